@@ -186,7 +186,7 @@ Public Class MainForm
                     callsDb.Dispose()
                     callsDb = New Calls("Data Source = " & dbPath)
                 Catch exx As Exception
-                    Dbg("Tried reopening database, but failed: " & ex.Message)
+                    Dbg("Tried reopening database, but failed: " & exx.Message)
                 End Try
             End Try
 
