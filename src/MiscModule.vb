@@ -72,7 +72,7 @@ Public Module MiscModule
     End Sub
 
     Public Function App_Path() As String
-        Return Application.StartupPath & "\"
+        Return Path.GetDirectoryName(GetType(MiscModule).Assembly.Location) & "\"
     End Function
 
     ''' <summary>

@@ -74,7 +74,6 @@ Public Class ReportParametersForm
         'If the user left anything blank, let's assume he wants it all.
         If fromLine = "" Then fromLine = 0
         If toLine = "" Then toLine = "999"
-        If fromExt = "" Then fromExt = "0"
         If toExt = "" Then toExt = "9999"
 
         'Which report to run?
@@ -351,7 +350,7 @@ Public Class ReportParametersForm
                 ' These cells must stay in the same order and under the same conditions as the
                 ' headers in CreateTableHeaders. The grouping column is written first and is
                 ' skipped here so it does not appear twice.
-                If reportType <> reportTypes.LineReport Then _
+                If reportType <> reportTypes.ExtensionReport Then _
                     reportFile.WriteLine("<TD>" & WebUtility.HtmlEncode(.ExtNum) & " </TD>")
                 reportFile.WriteLine("<TD>" & WebUtility.HtmlEncode(.Direction) & " </TD>")
                 reportFile.WriteLine("<TD>" & .TimeStamp & " </TD>")
@@ -452,7 +451,7 @@ Public Class ReportParametersForm
                 reportFile.WriteLine("<TD BGCOLOR=""93B4ED"">Duration</TD>")
         End Select
 
-        If reportType <> reportTypes.LineReport Then _
+        If reportType <> reportTypes.ExtensionReport Then _
             reportFile.WriteLine("<TD BGCOLOR=""93B4ED"">Ext.</TD>")
         reportFile.WriteLine("<TD BGCOLOR=""93B4ED"">Dir.</TD>")
         reportFile.WriteLine("<TD BGCOLOR=""93B4ED"">Date & Time</TD>")
@@ -470,8 +469,8 @@ Public Class ReportParametersForm
 
     Private Function ConvertSecondsToHHMMSS(ByVal seconds As Integer) As String
         Dim span As TimeSpan = TimeSpan.FromSeconds(seconds)
-        ' This shows hours, minutes and seconds with two digits each, for example 3725 seconds
-        ' gives 01:02:05.
-        Return Format(span.Hours, "00") & ":" & Format(span.Minutes, "00") & ":" & Format(span.Seconds, "00")
+        ' This shows hours, minutes and seconds with at least two digits each, for example 3725
+        ' seconds gives 01:02:05 and 90000 seconds gives 25:00:00.
+        Return Format(Int(span.TotalHours), "00") & ":" & Format(span.Minutes, "00") & ":" & Format(span.Seconds, "00")
     End Function
 End Class

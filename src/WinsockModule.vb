@@ -4,7 +4,9 @@ Imports System.Threading
 
 ''' <summary>
 ''' A TCP client in the manner of the Winsock control: it connects to the PBX's SMDR port,
-''' reads on a background thread and raises DataArrival from that thread for each chunk received.
+''' reads on a background thread and raises DataArrival for each chunk received, on the thread
+''' that connected where that thread runs a message loop (Mono runs a form's Invoke on the
+''' caller's thread while the form is still loading), else on the reading thread.
 ''' </summary>
 Public Module WinsockModule
 
@@ -27,6 +29,7 @@ Public Module WinsockModule
         Private client As TcpClient
         Private state As WinsockStates = WinsockStates.Closed
         Private buffer As New StringBuilder
+        Private connectingContext As SynchronizationContext
 
         ''' <summary>
         ''' Connects to RemoteIP:RemotePort and starts reading; a failure to connect throws.
@@ -35,6 +38,7 @@ Public Module WinsockModule
             client = New TcpClient
             client.Connect(RemoteIP, RemotePort)
             state = WinsockStates.Connected
+            connectingContext = SynchronizationContext.Current
             Dim reader As New Thread(AddressOf ReadLoop)
             reader.IsBackground = True
             reader.Start(client)
@@ -51,7 +55,11 @@ Public Module WinsockModule
                     SyncLock buffer
                         buffer.Append(Encoding.ASCII.GetString(bytes, 0, count))
                     End SyncLock
-                    RaiseEvent DataArrival(Me, count)
+                    If connectingContext Is Nothing Then
+                        RaiseEvent DataArrival(Me, count)
+                    Else
+                        connectingContext.Send(Sub(unused) RaiseEvent DataArrival(Me, count), Nothing)
+                    End If
                 Loop
             Catch ex As Exception
                 ' the connection was closed from this side or failed

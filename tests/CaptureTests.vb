@@ -2,6 +2,7 @@ Imports System.Net
 Imports System.Net.Sockets
 Imports System.Text
 Imports System.Threading
+Imports System.Threading.Tasks
 Imports Magnify_1._5.My
 
 ''' <summary>
@@ -93,6 +94,29 @@ Public Class CaptureTests
         Assert.Equal(10, Run(Function() main.Last10CallsDataGridView.Rows.Count))
         Assert.Equal("202", GridRow(0)(4))
         Assert.Contains("Failed processing SMDR record", File.ReadAllText(folder & "debug.log"))
+    End Sub
+
+    ''' <summary>
+    ''' Starts the program again on the same data; the PBX sends the records as soon as the
+    ''' program connects, while the start still shows the trial notice.
+    ''' </summary>
+    Private Sub RestartWhilePbxSends(ByVal folder As String, ByVal ParamArray records() As String)
+        pbx.Close()
+        Dim sending As Task = Task.Run(Sub()
+                                           pbx = listener.AcceptTcpClient()
+                                           Send(records)
+                                       End Sub)
+        StartProgram(folder)
+        main = Run(Function() MyProject.Forms.MainForm)
+        sending.Wait()
+    End Sub
+
+    <Fact>
+    Public Sub RecordsSentWhileTheProgramStartsAreStored()
+        Dim folder As String = StartConnected()
+        RestartWhilePbxSends(folder, Record("I", "201", "3015551234 SMITH JOHN"))
+        WaitFor(Function() main.Last10CallsDataGridView.Rows.Count = 1)
+        Assert.Equal("3015551234", StoredCalls().Single.PhoneNum)
     End Sub
 
     <Fact>

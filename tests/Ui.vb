@@ -36,9 +36,11 @@ Friend Module Ui
     End Sub
 
     Private Sub ActOnShownForms(ByVal sender As Object, ByVal e As EventArgs)
-        For Each f As Form In System.Windows.Forms.Application.OpenForms.Cast(Of Form).ToList
+        ' Mono lists a form in OpenForms only the first time it is shown, so the dialogs are added
+        Dim dialogs() As Form = {MyProject.Forms.SetupForm, MyProject.Forms.PurgeForm, MyProject.Forms.ReportParametersForm}
+        For Each f As Form In System.Windows.Forms.Application.OpenForms.Cast(Of Form).Concat(dialogs).Distinct.ToList
             Dim act As Action(Of Form) = Nothing
-            If Not f.Visible OrElse handled.Contains(f) Then Continue For
+            If Not f.Visible OrElse Not f.IsHandleCreated OrElse handled.Contains(f) Then Continue For
             If f.Text = "Trial Version" Then
                 act = Sub(box) Press(box, "OK")
             ElseIf awaited.TryGetValue(f.Text, act) Then
@@ -53,9 +55,12 @@ Friend Module Ui
         Next
     End Sub
 
-    ''' <summary>When a form with this caption is shown, acts on it once.</summary>
+    ''' <summary>When a form with this caption is shown (again), acts on it once.</summary>
     Friend Sub WhenShown(ByVal caption As String, ByVal act As Action(Of Form))
-        Run(Sub() awaited(caption) = act)
+        Run(Sub()
+                awaited(caption) = act
+                handled.RemoveWhere(Function(f) f.Text = caption)
+            End Sub)
     End Sub
 
     ''' <summary>When a message box with this caption is shown, presses the button.</summary>
