@@ -23,9 +23,9 @@ Public Class CaptureTests
     End Function
 
     ''' <summary>Starts the program, points Setup at the PBX and takes the program's connection.</summary>
-    Private Function StartConnected(Optional ByVal folder As String = Nothing) As String
+    Private Function StartConnected() As String
         listener.Start()
-        folder = StartProgram(folder)
+        Dim folder As String = StartProgram()
         main = Run(Function() MyProject.Forms.MainForm)
         WhenShown("Setup", Sub(f)
                                Dim setup As SetupForm = CType(f, SetupForm)
@@ -101,14 +101,19 @@ Public Class CaptureTests
     ''' program connects, while the start still shows the trial notice.
     ''' </summary>
     Private Sub RestartWhilePbxSends(ByVal folder As String, ByVal ParamArray records() As String)
-        pbx.Close()
         Dim sending As Task = Task.Run(Sub()
                                            pbx = listener.AcceptTcpClient()
                                            Send(records)
                                        End Sub)
+        Restart(folder)
+        sending.Wait()
+    End Sub
+
+    ''' <summary>Drops the PBX's connection and starts the program again on the same data.</summary>
+    Private Sub Restart(ByVal folder As String)
+        pbx.Close()
         StartProgram(folder)
         main = Run(Function() MyProject.Forms.MainForm)
-        sending.Wait()
     End Sub
 
     <Fact>
@@ -125,9 +130,7 @@ Public Class CaptureTests
         Using db As New FileStream(folder & "calls.sdf", FileMode.Open)
             db.SetLength(512001)
         End Using
-        pbx.Close()
-        StartProgram(folder)
-        main = Run(Function() MyProject.Forms.MainForm)
+        Restart(folder)
         pbx = listener.AcceptTcpClient()
 
         Send(Record("I", "201", "3015551234 SMITH JOHN"))
