@@ -74,6 +74,7 @@ Public Class ReportParametersForm
         'If the user left anything blank, let's assume he wants it all.
         If fromLine = "" Then fromLine = 0
         If toLine = "" Then toLine = "999"
+        If fromExt = "" Then fromExt = "0"
         If toExt = "" Then toExt = "9999"
 
         'Which report to run?

@@ -39,7 +39,8 @@ Public Class ReportTests
     <Fact>
     Public Sub ExtensionReportGroupsTodaysCallsWithSubtotals()
         Store(CallAt(Today.AddHours(9), "In", "201", 120), CallAt(Today.AddHours(10), "Out", "202", 45),
-              CallAt(Today.AddHours(11), "Xfr", "201", 60), CallAt(Today.AddDays(-1), "In", "201", 30))
+              CallAt(Today.AddHours(11), "Xfr", "201", 60), CallAt(Today.AddDays(-1), "In", "201", 30),
+              CallAt(Today.AddHours(8), "In", "", 50))
         Run(Sub() MyProject.Forms.SetupForm.InternetLookupTextBox.Text = "http://lookup.example/?n=")
         Dim fromTime As Date, toTime As Date
         Dim report As String = RunReport(Sub(dialog)
@@ -79,8 +80,9 @@ Public Class ReportTests
                                          End Sub)
         Assert.Contains("<TITLE>Line Detail Report</TITLE>", report)
         Assert.DoesNotContain("<TD>In </TD>", report)
-        Assert.Contains("Total calls for Line 001: 2", report)
-        Assert.Contains("<H2>Call Grand Total: 3</H2>", report)
+        ' the call with a blank extension is left out of a blank range
+        Assert.Contains("Total calls for Line 001: 1", report)
+        Assert.Contains("<H2>Call Grand Total: 2</H2>", report)
 
         report = RunReport(Sub(dialog)
                                dialog.inboundCheckBox.Checked = True

@@ -10,6 +10,7 @@ Imports Magnify_1._5.My
 Friend Module Ui
 
     Private uiControl As Control
+    Private uiThread As Thread
     Private started As MainForm
     Private ReadOnly awaited As New Dictionary(Of String, Action(Of Form))
     Private ReadOnly handled As New HashSet(Of Form)
@@ -19,7 +20,7 @@ Friend Module Ui
     Private Sub EnsureStarted()
         If uiControl IsNot Nothing Then Return
         Dim ready As New ManualResetEvent(False)
-        Dim uiThread As New Thread(
+        uiThread = New Thread(
             Sub()
                 uiControl = New Control
                 uiControl.CreateControl()
@@ -33,6 +34,25 @@ Friend Module Ui
         uiThread.SetApartmentState(ApartmentState.STA)
         uiThread.Start()
         ready.WaitOne()
+        AddHandler AppDomain.CurrentDomain.DomainUnload, AddressOf StopProgram
+    End Sub
+
+    ''' <summary>
+    ''' When the tests are done, closes the last started main window, answering Yes, and ends the
+    ''' UI thread, so that unloading the tests' AppDomain aborts nothing of the program.
+    ''' </summary>
+    Private Sub StopProgram(ByVal sender As Object, ByVal e As EventArgs)
+        Try
+            If Run(Function() started IsNot Nothing AndAlso Not started.IsDisposed) Then
+                Answer("Exit Magnify Call Reporting?", "Yes")
+                Run(Sub() started.Close())
+            End If
+            uiControl.BeginInvoke(New Action(AddressOf System.Windows.Forms.Application.ExitThread))
+            If uiThread.Join(60000) Then Return
+        Catch ex As TimeoutException
+        End Try
+        ' a failed test left the program stuck on the UI thread, where no unload can end it
+        Environment.Exit(1)
     End Sub
 
     Private Sub ActOnShownForms(ByVal sender As Object, ByVal e As EventArgs)
