@@ -333,7 +333,9 @@ Public Class MainForm
         ' note preference
         If SetupForm.StartMinimizedCheckBox.Checked = True Then
             Dbg("Minimizing main form per end user preference")
-            Me.WindowState = FormWindowState.Minimized
+            ' for Mono, where Resize then makes the window anew before it is first shown and never
+            ' returns: there it starts shown
+            If Type.GetType("Mono.Runtime") Is Nothing Then Me.WindowState = FormWindowState.Minimized
         End If
 
         ' Preferences must be loaded into SetupForm before this call, because InitializeProg reads

@@ -125,6 +125,25 @@ Public Class CaptureTests
     End Sub
 
     <Fact>
+    Public Sub WithStartMinimizedSavedTheStartRunsOnceAndStoresCalls()
+        Dim folder As String = StartConnected()
+        WhenShown("Setup", Sub(f)
+                               CType(f, SetupForm).StartMinimizedCheckBox.Checked = True
+                               Press(f, "Save")
+                           End Sub)
+        Click(main, "SetupButton")
+        Dim title As String = Run(Function() main.Text)
+        ' Save connects anew
+        pbx = listener.AcceptTcpClient()
+        Seen.Clear()
+        RestartWhilePbxSends(folder, Record("I", "201", "3015551234 SMITH JOHN"))
+        WaitFor(Function() main.Last10CallsDataGridView.Rows.Count = 1)
+        Assert.Equal("3015551234", StoredCalls().Single.PhoneNum)
+        Assert.Equal(New String() {"Trial Version"}, Seen)
+        Assert.Equal(title, Run(Function() main.Text))
+    End Sub
+
+    <Fact>
     Public Sub TrialDatabaseOver500KBStopsStoringOnTheNextStart()
         Dim folder As String = StartConnected()
         Using db As New FileStream(folder & "calls.sdf", FileMode.Open)

@@ -61,11 +61,16 @@ Public Class StartTests
     End Sub
 
     <Fact>
-    Public Sub MinimizingTakesTheWindowOffTheTaskbar()
+    Public Sub MinimizingTakesTheWindowOffTheTaskbarAndRunsNoPartOfTheStartAgain()
+        Seen.Clear()
         StartProgram()
         Dim main As MainForm = Run(Function() MyProject.Forms.MainForm)
+        Dim title As String = Run(Function() main.Text)
         Run(Sub() main.WindowState = FormWindowState.Minimized)
         WaitFor(Function() Not main.ShowInTaskbar)
+        Run(Sub() main.OpenMainWindowToolStripMenuItem.PerformClick())
+        Assert.Equal(title, Run(Function() main.Text))
+        Assert.Equal(New String() {"Trial Version"}, Seen)
     End Sub
 
     <Fact>
