@@ -278,6 +278,9 @@ Public Class MainForm
                 netConnect.Close()
                 Dbg("Closed network connection")
             End If
+            ' for Mono, whose NotifyIcon is not added to components: left to its finalizer, it
+            ' waits on the tray at exit and the process spins
+            NotifyIcon1.Dispose()
 
         Else
             ' Every close path, including Windows shutdown, asks first. Answering No keeps the

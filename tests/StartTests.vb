@@ -74,7 +74,7 @@ Public Class StartTests
     End Sub
 
     <Fact>
-    Public Sub ClosingAsksAndNoKeepsRunning()
+    Public Sub ClosingAsksNoKeepsRunningAndYesRemovesTheTrayIcon()
         StartProgram()
         Dim main As MainForm = Run(Function() MyProject.Forms.MainForm)
         Seen.Clear()
@@ -84,8 +84,11 @@ Public Class StartTests
         Assert.False(Run(Function() main.IsDisposed))
         Assert.True(Run(Function() main.Visible))
 
+        Dim trayIconDisposed As Boolean = False
+        Run(Sub() AddHandler main.NotifyIcon1.Disposed, Sub() trayIconDisposed = True)
         Answer("Exit Magnify Call Reporting?", "Yes")
         Run(Sub() main.Close())
         Assert.True(Run(Function() main.IsDisposed))
+        Assert.True(trayIconDisposed)
     End Sub
 End Class
