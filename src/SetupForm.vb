@@ -29,5 +29,7 @@ Public Class SetupForm
 
     Private Sub PurgeButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PurgeButton.Click
         PurgeForm.ShowDialog()
+        ' for Mono, which enables the forms behind a dialog again only when it closes, not when Purge's Yes hides it
+        Me.Enabled = True
     End Sub
 End Class

@@ -129,20 +129,23 @@ Public Class ReportTests
     <Fact>
     Public Sub PurgeFromSetupDeletesTheCallsBeforeTheDateAfterYes()
         Store(CallAt(Today.AddDays(-2), "In", "201", 60), CallAt(Today.AddMinutes(-1), "In", "201", 60), CallAt(Today, "In", "201", 60))
-        For Each reply As String In {"No", "Yes"}
+        ' Yes first: Mono disables Setup behind Purge... only the first time Setup is shown; No then
+        ' has a date that would purge the last call
+        For Each reply As String In {"Yes", "No"}
             Answer("Confirm Data Purge", reply)
             If reply = "Yes" Then Answer("Call Records Purged", "OK")
             WhenShown("Purge Call Data", Sub(f)
-                                             CType(f, PurgeForm).PurgeDateTimePicker.Value = Today
+                                             CType(f, PurgeForm).PurgeDateTimePicker.Value = If(reply = "Yes", Today, Today.AddDays(1))
                                              Press(f, "Purge")
                                              If f.Visible Then Press(f, "Cancel")
                                          End Sub)
             WhenShown("Setup", Sub(f)
                                    Press(f, "Purge...")
+                                   ' answers only if Purge... left Setup enabled again
                                    Press(f, "Cancel")
                                End Sub)
             Click(main, "SetupButton")
-            Assert.Equal(If(reply = "No", 3, 1), StoredCount())
+            Assert.Equal(1, StoredCount())
         Next
         Assert.Contains("Call Records Purged", Seen)
     End Sub

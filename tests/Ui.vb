@@ -38,8 +38,9 @@ Friend Module Ui
     End Sub
 
     ''' <summary>
-    ''' When the tests are done, closes the last started main window, answering Yes, and ends the
-    ''' UI thread, so that unloading the tests' AppDomain aborts nothing of the program.
+    ''' When the tests are done, closes the last started main window, answering Yes, disposes its
+    ''' forms and ends the UI thread, so that unloading the tests' AppDomain aborts nothing of the
+    ''' program.
     ''' </summary>
     Private Sub StopProgram(ByVal sender As Object, ByVal e As EventArgs)
         Try
@@ -47,12 +48,30 @@ Friend Module Ui
                 Answer("Exit Magnify Call Reporting?", "Yes")
                 Run(Sub() started.Close())
             End If
-            uiControl.BeginInvoke(New Action(AddressOf System.Windows.Forms.Application.ExitThread))
+            uiControl.BeginInvoke(New Action(Sub()
+                                                 ThrowAwayForms()
+                                                 System.Windows.Forms.Application.ExitThread()
+                                             End Sub))
             If uiThread.Join(60000) Then Return
         Catch ex As TimeoutException
         End Try
         ' a failed test left the program stuck on the UI thread, where no unload can end it
         Environment.Exit(1)
+    End Sub
+
+    ''' <summary>
+    ''' Disposes the last start's forms and closes its connection, so that no form is left to Mono's
+    ''' finalizer, which lays out its controls with fonts that may already be finalized.
+    ''' </summary>
+    Private Sub ThrowAwayForms()
+        If started IsNot Nothing AndAlso Not started.IsDisposed Then started.netConnect.Close()
+        With MyProject.Forms
+            .MainForm = Nothing
+            .SetupForm = Nothing
+            .PurgeForm = Nothing
+            .ReportParametersForm = Nothing
+            .BrowserForm = Nothing
+        End With
     End Sub
 
     Private Sub ActOnShownForms(ByVal sender As Object, ByVal e As EventArgs)
@@ -133,15 +152,7 @@ Friend Module Ui
     Friend Function StartProgram(Optional ByVal dataFolder As String = Nothing) As String
         If dataFolder Is Nothing Then dataFolder = Path.Combine(Path.GetTempPath(), "magnify-" & Guid.NewGuid.ToString("N")) & Path.DirectorySeparatorChar
         Run(Sub()
-                ' the previous start's forms are thrown away and its connection closed
-                If started IsNot Nothing AndAlso Not started.IsDisposed Then started.netConnect.Close()
-                With MyProject.Forms
-                    .MainForm = Nothing
-                    .SetupForm = Nothing
-                    .PurgeForm = Nothing
-                    .ReportParametersForm = Nothing
-                    .BrowserForm = Nothing
-                End With
+                ThrowAwayForms()
                 appDataPath = dataFolder
                 updateDatabaseUponSmdrArrival = True
                 started = MyProject.Forms.MainForm
