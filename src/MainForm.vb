@@ -13,6 +13,8 @@ Public Class MainForm
     Public preferences As New Hashtable
     Private minutesElapsed As Integer = 0
     Private callsDb As Calls
+    ' the start of a record whose line break has not arrived yet
+    Private smdrRemainder As String = ""
    
 
     ''' <summary>
@@ -54,14 +56,19 @@ Public Class MainForm
         ' reset timeout counter
         minutesElapsed = 0
 
-        ' Line breaks are removed so the Setup regex sees the record as one line.
-        newData = newData.Replace(vbCrLf, "")
-        Dbg("SMDR data received: " & newData)
+        ' Each record ends with a line break. A read may hold several records or part of one, so
+        ' the text after the last line break is kept for the next read, and each record is
+        ' handled on its own, without its line break, so the Setup regex sees it as one line.
+        Dim records() As String = (smdrRemainder & newData).Split(New String() {vbCrLf}, StringSplitOptions.None)
+        smdrRemainder = records(records.Length - 1)
+        For Each newData In records.Take(records.Length - 1)
+            Dbg("SMDR data received: " & newData)
 
-        ' The appropriate way to update the GUI is to invoke it within a form.  Invoking is a type of message passing that ensures that the GUI only has a single thread accessing it at a time.
-        Dim d As New SetTextCallback(AddressOf ProcessSmdrData)
-        ' Invoke runs ProcessSmdrData on the UI thread and waits until it finishes.
-        Me.Invoke(d, New Object() {newData})
+            ' The appropriate way to update the GUI is to invoke it within a form.  Invoking is a type of message passing that ensures that the GUI only has a single thread accessing it at a time.
+            Dim d As New SetTextCallback(AddressOf ProcessSmdrData)
+            ' Invoke runs ProcessSmdrData on the UI thread and waits until it finishes.
+            Me.Invoke(d, New Object() {newData})
+        Next
 
     End Sub
 
@@ -102,10 +109,10 @@ Public Class MainForm
                 Dim extNumString As String = m.Groups("Ext").Value.Trim
                 ' An extension of "0" is stored and shown as blank.
                 If extNumString = "0" Then extNumString = ""
-                Dim NumberNameString As String = m.Groups("NameNumber").Value
+                ' A number without a name may have no space after it: the space added here then
+                ' makes the whole field the number and leaves the name blank.
+                Dim NumberNameString As String = m.Groups("NameNumber").Value & " "
                 Dim breakPosition As Integer = NumberNameString.IndexOf(" ")
-                ' If NameNumber has no space, IndexOf returns -1 and Substring throws. The outer
-                ' catch then drops the record and reopens the database.
                 Dim phoneNumString As String = NumberNameString.Substring(0, breakPosition)
                 Dim nameString As String = NumberNameString.Substring(breakPosition + 1).Trim
                 Dim acctCodeString = m.Groups("AcctCode").Value.Trim
@@ -223,6 +230,8 @@ Public Class MainForm
             netConnect.Close()
             Dbg("Closing current network connection")
         End If
+        ' a record cut off by the old connection would spoil the first one on the new
+        smdrRemainder = ""
         ' This sleep blocks the UI thread for one second on every reconnect, including those
         ' started by the timer.
         Thread.Sleep(1000)

@@ -43,10 +43,15 @@ Public Class CaptureTests
     ''' <summary>Sends each record on its own, as a PBX does one call at a time.</summary>
     Private Sub Send(ByVal ParamArray records() As String)
         For Each r As String In records
-            Dim bytes() As Byte = Encoding.ASCII.GetBytes(r & vbCrLf)
-            pbx.GetStream.Write(bytes, 0, bytes.Length)
-            Thread.Sleep(200)
+            Write(r & vbCrLf)
         Next
+    End Sub
+
+    ''' <summary>Writes the text as it is, which the program takes in one read.</summary>
+    Private Sub Write(ByVal text As String)
+        Dim bytes() As Byte = Encoding.ASCII.GetBytes(text)
+        pbx.GetStream.Write(bytes, 0, bytes.Length)
+        Thread.Sleep(200)
     End Sub
 
     Private Function StoredCalls() As List(Of Calls1)
@@ -82,6 +87,18 @@ Public Class CaptureTests
         Assert.Equal(New String() {"SMITH JOHN", "", "NEW YORK NY", "P1", "ACME CORP"}, calls.Select(Function(c) c.Name).ToArray)
         Assert.Equal("4410", calls(2).AcctCode)
         Assert.Equal("", calls(3).ExtNum)
+
+        ' a PBX that leaves out trailing blanks, with a regex to match: a number without a name has
+        ' no space after it; two records and the start of a third come in one read, and the third
+        ' ends in the next one
+        Run(Sub() MyProject.Forms.SetupForm.SmdrRegexTextBox.Text = SmdrRegex.Replace("(?<NameNumber>.{32}) ", "(?<NameNumber>\S+(?: \S+)*) *"))
+        Dim split As String = "O 12/16 10:01 00:12:10 001 203  12125559876 NEW YORK NY          4410"
+        Write("O 12/16 09:15 00:00:45 002 202  5554321" & vbCrLf & "I 12/16 09:20 00:01:00 001 201  3015550000 ACME CORP" & vbCrLf & split.Substring(0, 20))
+        Write(split.Substring(20) & vbCrLf)
+        WaitFor(Function() StoredCalls().Count = 8)
+        calls = StoredCalls()
+        Assert.Equal(New String() {"3015554321", "3015550000", "2125559876"}, calls.Skip(5).Select(Function(c) c.PhoneNum).ToArray)
+        Assert.Equal(New String() {"", "ACME CORP", "NEW YORK NY"}, calls.Skip(5).Select(Function(c) c.Name).ToArray)
     End Sub
 
     <Fact>

@@ -79,6 +79,8 @@ Public Class ReportTests
                                              dialog.lineNumRadioButton.Checked = True
                                          End Sub)
         Assert.Contains("<TITLE>Line Detail Report</TITLE>", report)
+        ' the line report shows the extension column
+        Assert.Contains("<TD>201 </TD>", report)
         Assert.DoesNotContain("<TD>In </TD>", report)
         ' the call with a blank extension is left out of a blank range
         Assert.Contains("Total calls for Line 001: 1", report)
