@@ -66,6 +66,10 @@ Public Class StartTests
         StartProgram()
         Dim main As MainForm = Run(Function() MyProject.Forms.MainForm)
         Dim title As String = Run(Function() main.Text)
+        ' as a user does, once the window manager has settled the new window: Mono, minimizing it
+        ' before then, can take the window manager's late answers for the window it makes anew
+        ' and bring that back to the taskbar
+        System.Threading.Thread.Sleep(1000)
         Run(Sub() main.WindowState = FormWindowState.Minimized)
         WaitFor(Function() Not main.ShowInTaskbar)
         Run(Sub() main.OpenMainWindowToolStripMenuItem.PerformClick())
