@@ -444,7 +444,7 @@ Public Class MainForm
 
         Dbg("User's main drive letter is", driveLetter)
 
-        Dbg("Checking serial number", "")
+        Dbg("Checking serial number")
 
         ' got hard drive serial #
         driveSerialNum = DriveSerial(driveLetter)

@@ -2,7 +2,7 @@ Public Class PurgeForm
 
     Private Sub PurgeButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PurgeButton.Click
         If MessageBox.Show("Are you sure you want to purge all data before " & Me.PurgeDateTimePicker.Value.ToShortDateString & "?" & Chr(13) & Chr(10) & "This process is irreversible.", "Confirm Data Purge", MessageBoxButtons.YesNo, MessageBoxIcon.Warning) = Windows.Forms.DialogResult.Yes Then
-            Dbg("User has confirmed desire to purge all records before " & Me.PurgeDateTimePicker.Value.ToShortDateString, "", "")
+            Dbg("User has confirmed desire to purge all records before " & Me.PurgeDateTimePicker.Value.ToShortDateString)
             Me.Hide()
             'Get cutoff date
             Try
@@ -17,17 +17,17 @@ Public Class PurgeForm
                 ' The count is taken in its own query before the loop, so the reported total is
                 ' not read from the deletions.
                 Dim recordCount As Integer = query.Count
-                Dbg("Attempting to purge " & recordCount.ToString & " records....", "", "")
+                Dbg("Attempting to purge " & recordCount.ToString & " records....")
                 For Each callRecord In query
                     db.Calls1.DeleteOnSubmit(callRecord)
                 Next
                 ' Nothing is removed until this call, and a failure here is reported by the Catch
                 ' below.
                 db.SubmitChanges()
-                Dbg("Successfully purged records", "", "")
+                Dbg("Successfully purged records")
                 MessageBox.Show("Successfully purged a total of " & recordCount & " records.", "Call Records Purged", MessageBoxButtons.OK, MessageBoxIcon.Information)
             Catch ex As Exception
-                Dbg("Failed to purge call records: " & ex.Message, "", "")
+                Dbg("Failed to purge call records: " & ex.Message)
                 MessageBox.Show("Failed to purge call records: " & Chr(13) & Chr(10) & ex.Message, "Call Records Purged", MessageBoxButtons.OK, MessageBoxIcon.Warning)
             End Try
 

@@ -97,7 +97,7 @@ Public Class ReportParametersForm
             Try
                 File.Delete(appDataPath & "report.htm")
             Catch ex As Exception
-                Dbg("Unable to delete 'report.htm' in preparation for re-creation: " & ex.Message, "", "")
+                Dbg("Unable to delete 'report.htm' in preparation for re-creation: " & ex.Message)
             End Try
         End If
 
@@ -419,7 +419,7 @@ Public Class ReportParametersForm
 
         reportFile.WriteLine("</BODY>")
         reportFile.WriteLine("</HTML>")
-        Dbg("Closing the HTML file and database", "", "")
+        Dbg("Closing the HTML file and database")
         ' Closing flushes the writer, so the file is complete before the browser is asked to show
         ' it.
         reportFile.Close()
