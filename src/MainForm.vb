@@ -164,7 +164,7 @@ Public Class MainForm
                 ' make sure there are never more than 10 rows in the Last10DataGrid control
                 If Me.Last10CallsDataGridView.Rows.Count = 10 Then Me.Last10CallsDataGridView.Rows.RemoveAt(0)
                 ' make new row now
-                Me.Last10CallsDataGridView.Rows.Add(New String() {directionText, timeStampString.ToString, duration, lineString, extNumString, phoneNumDispayString, nameString, acctCodeString})
+                Me.Last10CallsDataGridView.Rows.Add(New String() {directionText, timeStampString, duration, lineString, extNumString, phoneNumDispayString, nameString, acctCodeString})
 
                 ' create a new row in the database
                 Dim newCallRow As New Calls1
@@ -301,7 +301,7 @@ Public Class MainForm
 
 
     Private Sub MainForm_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
-        Me.Text = Me.Text & " " & Application.ProductVersion.ToString
+        Me.Text = Me.Text & " " & Application.ProductVersion
 
 
         If Not Directory.Exists(appDataPath) Then

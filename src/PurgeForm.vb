@@ -1,7 +1,7 @@
 Public Class PurgeForm
 
     Private Sub PurgeButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PurgeButton.Click
-        If MessageBox.Show("Are you sure you want to purge all data before " & Me.PurgeDateTimePicker.Value.ToShortDateString & "?" & Chr(13) & Chr(10) & "This process is irreversible.", "Confirm Data Purge", MessageBoxButtons.YesNo, MessageBoxIcon.Warning) = Windows.Forms.DialogResult.Yes Then
+        If MessageBox.Show("Are you sure you want to purge all data before " & Me.PurgeDateTimePicker.Value.ToShortDateString & "?" & vbCrLf & "This process is irreversible.", "Confirm Data Purge", MessageBoxButtons.YesNo, MessageBoxIcon.Warning) = Windows.Forms.DialogResult.Yes Then
             Dbg("User has confirmed desire to purge all records before " & Me.PurgeDateTimePicker.Value.ToShortDateString)
             Me.Hide()
             'Get cutoff date
@@ -9,7 +9,7 @@ Public Class PurgeForm
                 ' The cutoff is 23:59:59 on the day before the chosen date, so records on the
                 ' chosen date are kept. For example, picking 3/15 deletes everything up to 3/14
                 ' 23:59:59.
-                Dim purgeDate As Date = CDate(CStr(Me.PurgeDateTimePicker.Value.ToShortDateString) & " 23:59:59").AddDays(-1)
+                Dim purgeDate As Date = CDate(Me.PurgeDateTimePicker.Value.ToShortDateString & " 23:59:59").AddDays(-1)
                 Dim db As Calls = New Calls(dbPath)
                 Dim query = From callRecords In db.Calls1 _
                             Where callRecords.TimeStamp <= purgeDate _
@@ -28,7 +28,7 @@ Public Class PurgeForm
                 MessageBox.Show("Successfully purged a total of " & recordCount & " records.", "Call Records Purged", MessageBoxButtons.OK, MessageBoxIcon.Information)
             Catch ex As Exception
                 Dbg("Failed to purge call records: " & ex.Message)
-                MessageBox.Show("Failed to purge call records: " & Chr(13) & Chr(10) & ex.Message, "Call Records Purged", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+                MessageBox.Show("Failed to purge call records: " & vbCrLf & ex.Message, "Call Records Purged", MessageBoxButtons.OK, MessageBoxIcon.Warning)
             End Try
 
         End If

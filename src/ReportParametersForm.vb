@@ -72,7 +72,7 @@ Public Class ReportParametersForm
         lookupStr = SetupForm.InternetLookupTextBox.Text.Trim
 
         'If the user left anything blank, let's assume he wants it all.
-        If fromLine = "" Then fromLine = 0
+        If fromLine = "" Then fromLine = "0"
         If toLine = "" Then toLine = "999"
         If fromExt = "" Then fromExt = "0"
         If toExt = "" Then toExt = "9999"
