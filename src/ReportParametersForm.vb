@@ -395,7 +395,7 @@ Public Class ReportParametersForm
             averageDuration = CInt(subtotalDuration / subtotalCalls)
         End If
 
-        If reportType <> reportTypes.DurationReport And reportType <> reportTypes.DurationReport Then
+        If reportType <> reportTypes.DurationReport Then
             reportFile.WriteLine("<TD>Total time: " & ConvertSecondsToHHMMSS(subtotalDuration) & "</TD>")
             reportFile.WriteLine("<TD>Average time: " & ConvertSecondsToHHMMSS(averageDuration) & "</TD>")
         End If
